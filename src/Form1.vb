@@ -84,18 +84,20 @@ Public Class Form1
         ' zoom set for the key apply to every sheet. The crops are numbered mdata\cdata1.png
         ' onwards in Kaito order.
         For kx As Integer = 1 To datasu
-            Dim FileName As String = bkpath2 & "\" & Kaito.Items(kx - 1).ToString
+            Dim FileName As String = Path.Combine(bkpath2, Kaito.Items(kx - 1).ToString)
             Dim bmp As Image = Image.FromFile(FileName)
             Skgazo.Image = bmp
             RIMG(kx) = FileName
             Dim pic As New Bitmap(Me.Width, Me.Height)
-            Me.DrawToBitmap(pic, New Rectangle(0, 0, Me.Width, Me.Height))
+            Using g As Graphics = Graphics.FromImage(pic)
+                g.CopyFromScreen(Me.Location, Point.Empty, Me.Size)
+            End Using
             Dim crec As New Rectangle(kygz, kyhz, kywd, kyht)
             Dim cropImage As New Bitmap(crec.Width, crec.Height)
             Using grap As Graphics = Graphics.FromImage(cropImage)
                 grap.DrawImage(pic, New Rectangle(0, 0, cropImage.Width, cropImage.Height), crec, GraphicsUnit.Pixel)
             End Using
-            Dim kgcd As String = "mdata\cdata" & kx.ToString & ".png"
+            Dim kgcd As String = Path.Combine("mdata", "cdata" & kx.ToString & ".png")
             cropImage.Save(kgcd)
             pic.Dispose()
             cropImage.Dispose()
@@ -133,7 +135,7 @@ Public Class Form1
 
         For nk As Integer = 1 To datasu
             rdbg = nk
-            filePath = "mdata\rdata" & nk.ToString & ".csv"
+            filePath = Path.Combine("mdata", "rdata" & nk.ToString & ".csv")
             Mcread()
             ' A sheet whose column count differs from the key's is a different form. mierr 3 asks
             ' the user to remove the image rather than repair it.
@@ -279,7 +281,7 @@ Public Class Form1
         ' Datasave copies Avebox.Text into the "ave" row, so it must run after Avebox is filled
         ' above.
         Datasave()
-        filePath = bkpath2 & "\" & "saitendata.csv"
+        filePath = Path.Combine(bkpath2, "saitendata.csv")
         Dim ext As String = Path.GetExtension(filePath).ToLower()
         Dim dir As String = Path.GetDirectoryName(filePath)
         Dim sjis As System.Text.Encoding =
@@ -595,7 +597,7 @@ Public Class Form1
         Dim sp As New System.Media.SoundPlayer(myStream)
         '再生する
         sp.PlaySync()
-        bkpath2 = bkpath & "\" & ListBox1.Text
+        bkpath2 = Path.Combine(bkpath, ListBox1.Text)
         Dim filist() As String
         ' Only .png files directly in the folder count. Their order in Kaito fixes the sheet
         ' indices used in scoring.
@@ -898,7 +900,7 @@ Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Relative paths elsewhere (mdata, read.exe, manual.html) resolve against the current
         ' directory. A failure to create these folders is ignored here.
-        bkpath = Environment.CurrentDirectory & "\解答"
+        bkpath = Path.Combine(Environment.CurrentDirectory, "解答")
 
         If Not IO.Directory.Exists(bkpath) Then
             Try
@@ -908,7 +910,7 @@ Public Class Form1
             End Try
         End If
         Dim kpath As String
-        kpath = Environment.CurrentDirectory & "\mdata"
+        kpath = Path.Combine(Environment.CurrentDirectory, "mdata")
 
         If Not IO.Directory.Exists(kpath) Then
             Try
@@ -937,14 +939,16 @@ Public Class Form1
         Dim pic As New Bitmap(Me.Width, Me.Height)
         ' The capture is taken of the whole form, so whatever Skgazo shows, at its current
         ' position and zoom, is what gets read.
-        Me.DrawToBitmap(pic, New Rectangle(0, 0, Me.Width, Me.Height))
+        Using g As Graphics = Graphics.FromImage(pic)
+            g.CopyFromScreen(Me.Location, Point.Empty, Me.Size)
+        End Using
 
         Dim crec As New Rectangle(kygz, kyhz, kywd, kyht)
         Dim cropImage As New Bitmap(crec.Width, crec.Height)
         Using grap As Graphics = Graphics.FromImage(cropImage)
             grap.DrawImage(pic, New Rectangle(0, 0, cropImage.Width, cropImage.Height), crec, GraphicsUnit.Pixel)
         End Using
-        cropImage.Save("mdata\cdata.png")
+        cropImage.Save(Path.Combine("mdata", "cdata.png"))
         pic.Dispose()
         cropImage.Dispose()
 
@@ -975,7 +979,7 @@ Public Class Form1
             Exit Sub
         End If
         rdbg = 0
-        filePath = "mdata\rdata.csv"
+        filePath = Path.Combine("mdata", "rdata.csv")
         Mcread()
         ' Kept so that every student sheet can be checked against the key's column count.
         skmondaisu = mondaisu
@@ -1156,7 +1160,7 @@ Public Class Form1
         Dim k As Integer
         If Kaito.SelectedIndex >= 0 Then
             k = Kaito.SelectedIndex
-            Dim bmp As Image = Image.FromFile(bkpath2 & "\" & Kaito.Items(k).ToString)
+            Dim bmp As Image = Image.FromFile(Path.Combine(bkpath2, Kaito.Items(k).ToString))
             Skgazo.Image = bmp
             TmBtn.Visible = False
             TpBtn.Visible = False
@@ -1544,7 +1548,7 @@ Public Class Form1
         stt = 0
         Dim fileDialog As OpenFileDialog = New OpenFileDialog()
         '「開く」ダイアログの初期設定
-        fileDialog.InitialDirectory = Environment.CurrentDirectory & "\正解"
+        fileDialog.InitialDirectory = Path.Combine(Environment.CurrentDirectory, "正解")
         fileDialog.Filter = "画像ファイル(*.png)|*.png"
         fileDialog.Title = "正解のファイルを選んで下さい。"
         fileDialog.RestoreDirectory = True
