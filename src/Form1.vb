@@ -88,6 +88,8 @@ Public Class Form1
             Dim bmp As Image = Image.FromFile(FileName)
             Skgazo.Image = bmp
             RIMG(kx) = FileName
+            ' The sheet is painted on screen before the screen is captured.
+            Application.DoEvents()
             Dim pic As New Bitmap(Me.Width, Me.Height)
             Using g As Graphics = Graphics.FromImage(pic)
                 g.CopyFromScreen(Me.Location, Point.Empty, Me.Size)
