@@ -9,10 +9,14 @@ Module Kit
     Public ReadOnly Bin As String = AppDomain.CurrentDomain.BaseDirectory
     Public Const Key As String = "123456789012345678901234567890"
 
-    ''' <summary>Form1 shown with the program's folder as the current folder, as the start runs it.</summary>
+    ''' <summary>
+    ''' Form1 shown with the program's folder as the current folder, as the start runs it. Each
+    ''' window is put at the screen's top left corner, since Mono places every
+    ''' further window lower and the screen capture needs the whole window on screen.
+    ''' </summary>
     Function Hiraku() As Form1
         Environment.CurrentDirectory = Bin
-        Dim f As New Form1()
+        Dim f As New Form1 With {.StartPosition = FormStartPosition.Manual, .Location = Point.Empty}
         f.Show()
         Application.DoEvents()
         Return f
