@@ -85,7 +85,7 @@ Public Class Form1
         ' onwards in Kaito order.
         For kx As Integer = 1 To datasu
             Dim FileName As String = Path.Combine(bkpath2, Kaito.Items(kx - 1).ToString)
-            Dim bmp As Image = Image.FromFile(FileName)
+            Dim bmp As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(FileName)))
             Skgazo.Image = bmp
             RIMG(kx) = FileName
             ' The sheet is painted on screen before the screen is captured.
@@ -130,6 +130,7 @@ Public Class Form1
         Loop
         If stp > 300 Then
             Cmnt.Text = "読取できません。"
+            tmgo = 0
             stt = 0
             Exit Sub
         End If
@@ -166,7 +167,7 @@ Public Class Form1
                 tan = Integer.Parse(KG(nk, 2))
             End If
             Dim bgno As Integer = juu + tan
-            Dim bgz As Image = Image.FromFile(RIMG(nk))
+            Dim bgz As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(RIMG(nk))))
             Skgazo.Image = bgz
             If mierr = 0 Then
                 TextBox2.Text += bgno.ToString & ":" & Path.GetFileName(RIMG(nk)) & vbNewLine
@@ -258,10 +259,10 @@ Public Class Form1
         If aveten < 10 Then
             Avebox.Text = "平均 " + aveten.ToString("0.0")
         End If
-        If aveten > 9 And aveten < 100 Then
+        If aveten >= 10 And aveten < 100 Then
             Avebox.Text = "平均 " + aveten.ToString("00.0")
         End If
-        If aveten > 99 Then
+        If aveten >= 100 Then
             Avebox.Text = "平均" + aveten.ToString("000.0")
         End If
         KekkaBox.Items.Clear()
@@ -289,12 +290,13 @@ Public Class Form1
         Dim sjis As System.Text.Encoding =
             System.Text.Encoding.GetEncoding("Shift_JIS")
 
-        ' Open the file to write.
-        Dim sw As New StreamWriter(filePath, False, sjis)
+        Dim sw As StreamWriter = Nothing
 
         If ext.Contains(".csv") Then
             Dim file As String = Path.GetFileName(filePath)
             Try
+                ' Open the file to write.
+                sw = New StreamWriter(filePath, False, sjis)
                 For ii As Integer = 0 To svsu
                     ' Write to the file.
                     For jx As Integer = 0 To 2
@@ -321,7 +323,11 @@ Public Class Form1
                 sp.PlaySync()
                 mierr = 1
                 Cmnt.Text = "エラー!!　保存できません!!"
-                sw.Close()
+                If sw IsNot Nothing Then
+                    sw.Close()
+                End If
+                tmgo = 0
+                stt = 0
             End Try
         End If
 
@@ -1162,7 +1168,7 @@ Public Class Form1
         Dim k As Integer
         If Kaito.SelectedIndex >= 0 Then
             k = Kaito.SelectedIndex
-            Dim bmp As Image = Image.FromFile(Path.Combine(bkpath2, Kaito.Items(k).ToString))
+            Dim bmp As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(Path.Combine(bkpath2, Kaito.Items(k).ToString))))
             Skgazo.Image = bmp
             TmBtn.Visible = False
             TpBtn.Visible = False
@@ -1344,10 +1350,10 @@ Public Class Form1
         If aveten < 10 Then
             TextBox1.Text += "平均 " + aveten.ToString("0.0")
         End If
-        If aveten > 9 And aveten < 100 Then
+        If aveten >= 10 And aveten < 100 Then
             TextBox1.Text += "平均 " + aveten.ToString("00.0")
         End If
-        If aveten > 99 Then
+        If aveten >= 100 Then
             TextBox1.Text += "平均 " + aveten.ToString("000.0")
         End If
         Hyobtn.Visible = False
@@ -1427,6 +1433,7 @@ Public Class Form1
             '終わり(次がない時)
             Me.printingPosition = 0
         End If
+        Me.printFont.Dispose()
     End Sub
 
     Private printingText As String

@@ -56,6 +56,38 @@ Public Class YomitoriTests
         f.Close()
     End Sub
 
+    <Fact>
+    Sub ASaitendataThatCannotBeWrittenIsReportedAndScoringCanRunAgain()
+        Dim d As String = Kumi("kakenai", Kotae("01", Key))
+        Directory.CreateDirectory(Path.Combine(d, "saitendata.csv"))
+        Dim f As Form1 = Seikai(Kotae("  ", Key))
+        Saiten(f, "kakenai")
+        Assert.Equal("エラー!!　保存できません!!", f.Cmnt.Text)
+        Directory.Delete(Path.Combine(d, "saitendata.csv"))
+        Saiten(f, "kakenai")
+        Assert.StartsWith("採点終了。", f.Cmnt.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Sub WhenReadExeDoesNotAnswerScoringCanRunAgain()
+        Kumi("kotaenai", Kotae("01", Key))
+        Dim f As Form1 = Seikai(Kotae("  ", Key))
+        Dim exe As String = Path.Combine(Bin, "read.exe")
+        File.Move(exe, exe & ".bak")
+        Try
+            File.Copy("/bin/true", exe)
+            Saiten(f, "kotaenai")
+            Assert.Equal("読取できません。", f.Cmnt.Text)
+        Finally
+            File.Delete(exe)
+            File.Move(exe & ".bak", exe)
+        End Try
+        Saiten(f, "kotaenai")
+        Assert.Equal({" 1: 60"}, f.KekkaBox.Items.Cast(Of String)())
+        f.Close()
+    End Sub
+
     ''' <summary>Writes an answer file: 32 column marks on top, ten row marks on the left, then the bubbles.</summary>
     Shared Function Rdata(cols As Integer, ParamArray bubbles() As Point) As String
         Dim lines As New List(Of String)
