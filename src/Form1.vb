@@ -351,7 +351,7 @@ Public Class Form1
     ''' Lowers the points by one. rstbg is the clicked row, meaning question rstbg + 1. A value of
     ''' -1 means the 全 label was clicked, and every question takes the new value of question 1.
     ''' </summary>
-    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles TmBtn.Click
+    Private Sub TmBtn_Click(sender As Object, e As EventArgs) Handles TmBtn.Click
         'リソースのストリームを取得
         Dim myStream As System.IO.Stream = My.Resources.poi
         'SoundPlayerオブジェクトを作成する
@@ -410,7 +410,7 @@ Public Class Form1
     ''' <summary>
     ''' Same as the minus button, but raises the points by one with no upper limit.
     ''' </summary>
-    Private Sub Button2_Click_1(sender As Object, e As EventArgs) Handles TpBtn.Click
+    Private Sub TpBtn_Click(sender As Object, e As EventArgs) Handles TpBtn.Click
         'リソースのストリームを取得
         Dim myStream As System.IO.Stream = My.Resources.poi
         'SoundPlayerオブジェクトを作成する
@@ -1084,7 +1084,7 @@ Public Class Form1
         Cmnt.Text += "解答が他の場所にあるときは[他]ボタンをクリック。"
     End Sub
 
-    Private Sub Sagyo2btn_Click_1(sender As Object, e As EventArgs) Handles Sagyo2btn.Click
+    Private Sub Sagyo2btn_Click(sender As Object, e As EventArgs) Handles Sagyo2btn.Click
         If stt = 1 Then
             Exit Sub
         End If
@@ -1255,7 +1255,7 @@ Public Class Form1
         TpBtn.Visible = True
     End Sub
 
-    Private Sub Prntbtn_Click(sender As Object, e As EventArgs) Handles Hyobtn.Click
+    Private Sub Hyobtn_Click(sender As Object, e As EventArgs) Handles Hyobtn.Click
         Skgazo.Image = Nothing
         Nolook()
         Sagyo5btn.BackColor = Color.FromArgb(128, 255, 255)
@@ -1440,7 +1440,7 @@ Public Class Form1
     Private printingPosition As Integer
     Dim printFont As System.Drawing.Font
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Prnbtn.Click
+    Private Sub Prnbtn_Click(sender As Object, e As EventArgs) Handles Prnbtn.Click
         '印刷するテキストをTextBox1.Textから代入
         Me.printingText = Me.TextBox1.Text
 
@@ -1527,7 +1527,7 @@ Public Class Form1
         Me.Close()
     End Sub
 
-    Private Sub Sagyo1_Click_1(sender As Object, e As EventArgs) Handles Sagyo1btn.Click
+    Private Sub Sagyo1btn_Click(sender As Object, e As EventArgs) Handles Sagyo1btn.Click
         If stt <> 1 Then
             Seikaiym()
         End If
@@ -1823,7 +1823,7 @@ Public Class Form1
     End Sub
 
     ''ペイントに送る
-    Private Sub PictureBox2_Click(sender As Object, e As EventArgs) Handles Paintpic.Click
+    Private Sub Paintpic_Click(sender As Object, e As EventArgs) Handles Paintpic.Click
         ' sspic is the sheet that last failed on a number mark. It is quoted so that a path with
         ' spaces reaches Paint as one argument.
         System.Diagnostics.Process.Start("mspaint.exe", """" & sspic & """")
