@@ -115,7 +115,7 @@ Public Class Form1
         ' mdata\rdataN.csv.
         Clipboard.SetText(datasu.ToString)
         Dim exefile As String = "read.exe"
-        Dim sona As Double = Shell("""" & exefile & """", AppWinStyle.NormalFocus, False)
+        Shell("""" & exefile & """", AppWinStyle.NormalFocus, False)
         Dim stp As Integer = 0
         Dim ckp As String = Clipboard.GetText
         Do While ckp <> danjump
@@ -286,14 +286,12 @@ Public Class Form1
         Datasave()
         filePath = Path.Combine(bkpath2, "saitendata.csv")
         Dim ext As String = Path.GetExtension(filePath).ToLower()
-        Dim dir As String = Path.GetDirectoryName(filePath)
         Dim sjis As System.Text.Encoding =
             System.Text.Encoding.GetEncoding("Shift_JIS")
 
         Dim sw As StreamWriter = Nothing
 
         If ext.Contains(".csv") Then
-            Dim file As String = Path.GetFileName(filePath)
             Try
                 ' Open the file to write.
                 sw = New StreamWriter(filePath, False, sjis)
@@ -359,7 +357,7 @@ Public Class Form1
         '再生する
         sp.PlaySync()
         If rstbg < 0 Then
-            TEN(1) += -1
+            TEN(1) -= 1
             ' Points never go below 0.
             If TEN(1) < 0 Then
                 TEN(1) = 0
@@ -368,7 +366,7 @@ Public Class Form1
                 TEN(i) = TEN(1)
             Next
         Else
-            TEN(rstbg + 1) += -1
+            TEN(rstbg + 1) -= 1
             If TEN(rstbg + 1) < 0 Then
                 TEN(rstbg + 1) = 0
             End If
@@ -469,7 +467,7 @@ Public Class Form1
         Dim gukz As Integer = 0
         SV(0, 0) = hjsu.ToString
         SV(1, 0) = mondaisu.ToString
-        SV(2, 0) = openflname.ToString
+        SV(2, 0) = openflname
         '得点計算
         For pp As Integer = 1 To hjsu
             tokuten(pp) = 0
@@ -572,8 +570,7 @@ Public Class Form1
             ' The parent of the chosen folder becomes the root listed in ListBox1, so the chosen
             ' folder appears with its siblings. A drive root has no parent: GetDirectoryName
             ' returns Nothing, which VB compares equal to "", so nothing changes.
-            Dim buff As String = Path.GetDirectoryName(fbd.SelectedPath)
-            bkpath = buff
+            bkpath = Path.GetDirectoryName(fbd.SelectedPath)
             If bkpath <> "" Then
                 Dim fol() As String
                 Label7.Text = "\" & Path.GetFileName(bkpath)
@@ -664,8 +661,6 @@ Public Class Form1
     ''' Every mark is then placed by matching its centre against both lists.
     ''' </summary>
     Private Sub Mcread()
-        Dim ext As String = Path.GetExtension(filePath).ToLower()
-
         ' Open the file to read from.
         Dim sr As New StreamReader(filePath)
         Try
@@ -968,7 +963,7 @@ Public Class Form1
         ' below ends when the clipboard reads "dan".
         Clipboard.SetText("0")
         Dim exefile As String = "read.exe"
-        Dim sona As Double = Shell("""" & exefile & """", AppWinStyle.NormalFocus, False)
+        Shell("""" & exefile & """", AppWinStyle.NormalFocus, False)
         Dim stp As Integer = 0
         Dim ckp As String = "wait"
         ' Polls every 50 ms and gives up after 300 checks, about 15 seconds plus redraw time.
@@ -1628,7 +1623,6 @@ Public Class Form1
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Dim filePath As String = OpenFileDialog1.FileName
 
-            Dim ext As String = Path.GetExtension(filePath).ToLower()
             Dim s As String
             Dim strCheckList() As String
             Dim oSr As New StreamReader(filePath, System.Text.Encoding.GetEncoding("Shift_JIS"))
