@@ -1,4 +1,4 @@
-''' <summary>The remaining jobs of Form1, one test each, and the rules they rest on.</summary>
+''' <summary>Opening and lining up the key, the points per question, and choosing the answers folder.</summary>
 Public Class SagyoTests
 
     <Fact>
